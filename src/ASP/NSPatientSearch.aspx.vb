@@ -12,6 +12,7 @@ Namespace ASP
 ''' </summary>
 Public Class ns_nspatientsearch_aspx
     Inherits Global.NS_NSPatientSearch
+    Implements System.Web.SessionState.IRequiresSessionState
 
     ''' <summary>
     ''' Shared across all requests. The first instance loads the string resource and the dependency
