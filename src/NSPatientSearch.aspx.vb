@@ -107,6 +107,10 @@ Public Class NS_NSPatientSearch
             selIP.Checked = True
         End If
 
+        ' Mono keeps the list's style as parsed when the control was built; reading in the style
+        ' restored from view state lets the handlers below hide the list again.
+        SearchListDiv.Style.Value = SearchListDiv.Attributes("style")
+
         ' Registered scripts last only for the current response, so the date picker setup is
         ' registered again on every request, postbacks included.
         _genFun.RunScript(Me, "Datepicker()", False)
