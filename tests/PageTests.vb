@@ -8,7 +8,7 @@ Public Class PageTests
     Public Sub OpensSignedInWithTheFormAndTheSessionCodes()
         Dim browser As Browser = Browser.SignedIn()
         Assert.Equal("200", browser.Status)
-        Assert.Matches("id=""selIP"" type=""radio"" name=""optPetient"" checked=""checked""", browser.Body)
+        Assert.Contains("id=""selIP"" type=""radio"" name=""optPetient"" checked=""checked""", browser.Body)
         Assert.Contains("id=""chkCurrentNS""", browser.Body)
         Assert.Contains("id=""hdnDoCode"" type=""hidden"" value=""D002""", browser.Body)
         Assert.Contains("var UserCode = 'NURSE1';", browser.Body)

@@ -14,7 +14,7 @@ Namespace Cylaza.Mediware.CAS.Core
         End Sub
 
         Public Sub Add(ByVal sField As String, ByVal sOperator As String, ByVal oValue As Object, ByVal sConjunction As String)
-            _items.Add(New Object() {sField, sOperator.Trim.ToUpper, oValue, sConjunction})
+            _items.Add(New Object() {sField, sOperator, oValue, sConjunction})
         End Sub
 
         ''' <summary>

@@ -14,7 +14,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' </summary>
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
-            If Len(context.Session("UserCode")) <= 0 Or Len(context.Session("HoCode")) <= 0 Then
+            If Len(context.Session("UserCode")) <= 0 OrElse Len(context.Session("HoCode")) <= 0 Then
                 context.Response.Redirect("../ErrorForm.aspx?Message=Session Expired.")
             End If
         End Sub
