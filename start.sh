@@ -19,5 +19,6 @@ FASTCGI=$!
 nginx -p "$ROOT/run/" -c "$ROOT/run/nginx.conf" -g 'daemon off;' &
 NGINX=$!
 trap 'kill $FASTCGI $NGINX 2>/dev/null' EXIT
+trap 'exit 130' INT TERM
 echo "Sign in: http://127.0.0.1:$PORT/SignIn.aspx?UserCode=NURSE1&HoCode=H01&NSCode=NS01,NS02"
 wait
