@@ -96,7 +96,7 @@ Public Class NS_NSPatientSearch
                 RunScript(" $('#DivPatInfo').fadeOut(1000);", False)
             Catch ex As Exception
                 Me._genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
-                Response.Redirect("ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
+                Response.Redirect("../ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
             Finally
                 dt.Dispose()
                 dtSch.Dispose()
@@ -314,6 +314,8 @@ Public Class NS_NSPatientSearch
 
 
         Catch ex As Exception
+            Me._genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            ShowMessage("Failed to Search Patient Details.", True)
             dtpatient.Dispose()
         End Try
 

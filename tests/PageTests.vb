@@ -1,3 +1,5 @@
+Imports System.IO
+Imports Mono.Data.Sqlite
 Imports Xunit
 
 ''' <summary>
@@ -102,6 +104,23 @@ Public Class PageTests
         browser.PostBack("btnSearch", "txtSearchFullName=Nobody")
         Assert.Contains("$('#divMessage').html('No patient found in given criteria')", browser.Body)
         Assert.DoesNotContain("SearchListDiv", browser.Body)
+
+        ' A search that fails, here for want of the hospital settings, is logged and says so.
+        Execute("ALTER TABLE HospitalSettings RENAME TO HospitalSettingsOff")
+        Try
+            browser.PostBack("btnSearch", "")
+        Finally
+            Execute("ALTER TABLE HospitalSettingsOff RENAME TO HospitalSettings")
+        End Try
+        Assert.Contains("$('#divMessage').html('Failed to Search Patient Details.')", browser.Body)
+        Assert.Contains("Method : SearchPatient", File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.GetData("DataDirectory"), "ErrorLog.txt")))
+    End Sub
+
+    Private Shared Sub Execute(ByVal sql As String)
+        Using con As New SqliteConnection("Data Source=|DataDirectory|Hospital.db")
+            con.Open()
+            Call New SqliteCommand(sql, con).ExecuteNonQuery()
+        End Using
     End Sub
 
     <Fact>
