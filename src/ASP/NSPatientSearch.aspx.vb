@@ -1185,7 +1185,7 @@ Public Class ns_nspatientsearch_aspx
         ' Five rows per page, so 23 matches give five pages and the last page holds three rows.
         grid.PageSize = 5
         grid.GridLines = GridLines.None
-        grid.Width = New Unit(98.0R, UnitType.Percentage)
+        grid.Width = New Unit(98, UnitType.Percentage)
         __BuildControl__control31(grid.AlternatingRowStyle)
         __BuildControl__control32(grid.RowStyle)
         __BuildControl__control33(grid.HeaderStyle)
