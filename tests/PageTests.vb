@@ -3,7 +3,7 @@ Imports Mono.Data.Sqlite
 Imports Xunit
 
 ''' <summary>
-''' The search page's jobs, each through the real page as the host runs it, on the demo data.
+''' The search page's features, each through the real page as the host runs it, on the demo data.
 ''' </summary>
 Public Class PageTests
     <Fact>
