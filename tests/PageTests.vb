@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Mono.Data.Sqlite
 Imports Xunit
 
 ''' <summary>
@@ -114,13 +113,6 @@ Public Class PageTests
         End Try
         Assert.Contains("$('#divMessage').html('Failed to Search Patient Details.')", browser.Body)
         Assert.Contains("Method : SearchPatient", File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.GetData("DataDirectory"), "ErrorLog.txt")))
-    End Sub
-
-    Private Shared Sub Execute(ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=|DataDirectory|Hospital.db")
-            con.Open()
-            Call New SqliteCommand(sql, con).ExecuteNonQuery()
-        End Using
     End Sub
 
     <Fact>

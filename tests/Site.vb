@@ -23,13 +23,18 @@ Friend Module Site
             File.Copy(dll, Path.Combine(dir, "bin", Path.GetFileName(dll)))
         Next
         File.Copy(Path.Combine(AppContext.BaseDirectory, "web.config"), Path.Combine(dir, "web.config"))
-        Using con As New SqliteConnection("Data Source=" & Path.Combine(dir, "App_Data", "Hospital.db"))
-            con.Open()
-            Call New SqliteCommand(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Hospital.sql")), con).ExecuteNonQuery()
-        End Using
         AppDomain.CurrentDomain.SetData("DataDirectory", Path.Combine(dir, "App_Data"))
+        Execute(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Hospital.sql")))
         Return CType(ApplicationHost.CreateApplicationHost(GetType(Host), "/", dir), Host)
     End Function
+
+    ''' <summary>Runs SQL on the site's database.</summary>
+    Friend Sub Execute(ByVal sql As String)
+        Using con As New SqliteConnection("Data Source=|DataDirectory|Hospital.db")
+            con.Open()
+            Call New SqliteCommand(sql, con).ExecuteNonQuery()
+        End Using
+    End Sub
 End Module
 
 ''' <summary>
